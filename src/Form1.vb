@@ -65,9 +65,9 @@ Public Class Form1
     Function GetFileName(ByVal path As String) As String
 
         ' Worked example: "C:\a\Song.mp3" gives last = 4 and ext = 9, so Substring(5, 4) returns
-        ' "Song". Only paths found with "*.mp3" reach here, so a "." after the last "\" is
+        ' "Song". Only paths found with "*.mp3" reach here, so a "." after the last separator is
         ' expected.
-        Dim last As Integer = path.LastIndexOf("\")
+        Dim last As Integer = path.LastIndexOf(IO.Path.DirectorySeparatorChar)
         Dim ext As Integer = path.LastIndexOf(".")
 
         ' Return the filename, without the extension
@@ -116,7 +116,7 @@ Public Class Form1
         'triggers a VB message that says this is the first time the app has been run.
         Dim apppath1 As String = apppath
         Dim sr As StreamReader
-        sr = New StreamReader("C:\apppath.txt")
+        sr = New StreamReader("c:\apppath.txt")
         apppath = sr.ReadToEnd()
 
         'If the C:\apppath.txt is empty, it'll prompt and do the FolderBrowserDialog
@@ -129,7 +129,7 @@ Public Class Form1
             ' written.
             If Folder.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 apppath = Folder.SelectedPath
-                justpath = apppath + "\"
+                justpath = apppath + IO.Path.DirectorySeparatorChar
             Else
                 End
             End If
@@ -140,7 +140,7 @@ Public Class Form1
             Exists = IO.File.Exists(path)
 
 
-            ' The stored path ends in "\" and WriteLine adds a line break after it. For example,
+            ' The stored path ends in the separator and WriteLine adds a line break after it. For example,
             ' "D:\Music\" is saved followed by CR/LF.
             newString = justpath.Replace(Chr(13), "").Replace(Chr(10), "")
             Using sw As New StreamWriter(IO.File.Open(path, FileMode.OpenOrCreate))
@@ -175,6 +175,14 @@ Public Class Form1
         sr.Dispose()
 
 
+        Call FadeIn()
+
+        Call Main()
+        Call StartWithTunes()
+
+    End Sub
+
+    Private Sub FadeIn()
         'Fades in the app at startup.
         Opacity = 0
         ' The fade-in adds 0.1 every 100 ms, so ten ticks take the form from 0 to 1 in about a
@@ -188,10 +196,6 @@ Public Class Form1
                               End Sub
 
         End With
-
-        Call Main()
-        Call StartWithTunes()
-
     End Sub
 
     Private Sub StartWithTunes()
@@ -690,7 +694,7 @@ ErrorHandler:
     Private Sub CMSChange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMSChange.Click
         On Error Resume Next
         'Kills the path text file called c:\apppath.txt to restart the application setup with the folder navigation.
-        Kill("C:\apppath.txt")
+        Kill("c:\apppath.txt")
         MsgBox("Mp3 Slave will now close. Restart Mp3 Slave to be prompted to change your playlist.", MsgBoxStyle.Information, "Mp3 Slave Playlist Change.")
         End
     End Sub
@@ -712,9 +716,6 @@ ErrorHandler:
             sw.WriteLine(TextToWrite)
             sw.WriteLine(TextToWrite2)
         End Using
-
-        ' Close the application
-        Application.Exit()
     End Sub
 
     Private Sub TalkNewsRadioToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TalkNewsRadioToolStripMenuItem.Click
