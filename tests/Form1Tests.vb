@@ -18,12 +18,11 @@ Public Class Form1Tests
         Return dir
     End Function
 
-    Private Function Start() As Form1
+    Private Sub Start()
         bar = New Form1()
         bar.Show()
         Pump(300)
-        Return bar
-    End Function
+    End Sub
 
     Private Shared Sub Pump(ByVal ms As Integer)
         Dim clock = Diagnostics.Stopwatch.StartNew()
