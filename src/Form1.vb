@@ -76,10 +76,10 @@ Public Class Form1
 
     End Function
 
-    'Checks if the INI file C:\Mp3Slave.ini exists, if not, it writes it, if so, it reads it.
+    'Checks if the INI file Mp3Slave.ini in the user's application data folder exists, if not, it writes it, if so, it reads it.
     Private Sub CheckForINI()
         On Error Resume Next
-        Dim path As String = "c:\Mp3Slave.ini"
+        Dim path As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Mp3Slave.ini")
         Dim Exists As Boolean 'Checks if path exists
 
         Exists = IO.File.Exists(path) 'Tests for file's existance
@@ -116,10 +116,11 @@ Public Class Form1
         'triggers a VB message that says this is the first time the app has been run.
         Dim apppath1 As String = apppath
         Dim sr As StreamReader
-        sr = New StreamReader("c:\apppath.txt")
+        sr = New StreamReader(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "apppath.txt"))
         apppath = sr.ReadToEnd()
+        sr.Dispose()
 
-        'If the C:\apppath.txt is empty, it'll prompt and do the FolderBrowserDialog
+        'If apppath.txt is empty, it'll prompt and do the FolderBrowserDialog
         If apppath = Nothing Then
             Dim Folder As New FolderBrowserDialog
             Folder.RootFolder = Environment.SpecialFolder.Desktop
@@ -134,7 +135,7 @@ Public Class Form1
                 End
             End If
 
-            Dim path As String = "c:\apppath.txt"
+            Dim path As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "apppath.txt")
             Dim Exists As Boolean
 
             Exists = IO.File.Exists(path)
@@ -170,9 +171,6 @@ Public Class Form1
         LineShape3.Y1 = 14
         LineShape3.Y2 = 14
         LBMain.Visible = False
-
-
-        sr.Dispose()
 
 
         Call FadeIn()
@@ -373,9 +371,10 @@ Public Class Form1
                 Pos = LBMain.SelectedIndex
                 ' Pos is the old 0-based index, so the next track is row Pos + 2. For example,
                 ' with index 3 selected this plays row 5, which is list index 4. The URL is set
-                ' before the selection moves, and the tooltips below read the new selection.
-                Player.URL = Playlist(Pos + 2, 0)
-                LBMain.SelectedIndex = LBMain.SelectedIndex + 1
+                ' before the selection moves, and the tooltips below read the new selection. At the
+                ' last index it plays the last track again.
+                Player.URL = Playlist(Math.Min(Pos + 2, LBMain.Items.Count), 0)
+                LBMain.SelectedIndex = Math.Min(LBMain.SelectedIndex + 1, LBMain.Items.Count - 1)
             Else
                 Dim Pos1 As Integer
                 Pos1 = LBMain.SelectedIndex
@@ -431,9 +430,9 @@ ErrorHandler:
                 Dim Pos As Integer
                 Pos = LBMain.SelectedIndex
                 ' Row Pos is the previous track: with index 3 selected this plays row 3, which is
-                ' list index 2. At index 0 it reads row 0, which Main never fills.
-                Player.URL = Playlist(Pos, 0)
-                LBMain.SelectedIndex = LBMain.SelectedIndex - 1
+                ' list index 2. At index 0 it plays row 1, the first track, again.
+                Player.URL = Playlist(Math.Max(Pos, 1), 0)
+                LBMain.SelectedIndex = Math.Max(LBMain.SelectedIndex - 1, 0)
             Else
                 Dim Pos1 As Integer
                 Pos1 = LBMain.SelectedIndex
@@ -620,11 +619,10 @@ ErrorHandler:
                     Player.Ctlcontrols.play()
                 End If
             Case WMPLib.WMPPlayState.wmppsMediaEnded 'Music ended
-                ' The end-of-list check comes before the shuffle and repeat checks, so finishing
-                ' the last entry stops advancing in every mode. bAllowPlay is Static and nothing
-                ' sets it back to True, so from then on no later wmppsReady state starts playback
-                ' by itself for the rest of the run.
-                If LBMain.SelectedIndex = LBMain.Items.Count - 1 Then
+                ' Finishing the last entry stops advancing unless Shuffle or Repeat is on. bAllowPlay
+                ' is Static and nothing sets it back to True, so from then on no later wmppsReady
+                ' state starts playback by itself for the rest of the run.
+                If LBMain.SelectedIndex = LBMain.Items.Count - 1 And CMSShuffle.Checked = False And CMSRepeat.Checked = False Then
                     bAllowPlay = False
                 Else
                     If CMSShuffle.Checked = True Then
@@ -693,15 +691,15 @@ ErrorHandler:
 
     Private Sub CMSChange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMSChange.Click
         On Error Resume Next
-        'Kills the path text file called c:\apppath.txt to restart the application setup with the folder navigation.
-        Kill("c:\apppath.txt")
+        'Kills the path text file called apppath.txt to restart the application setup with the folder navigation.
+        Kill(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "apppath.txt"))
         MsgBox("Mp3 Slave will now close. Restart Mp3 Slave to be prompted to change your playlist.", MsgBoxStyle.Information, "Mp3 Slave Playlist Change.")
         End
     End Sub
 
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         On Error Resume Next
-        Dim path As String = "c:\Mp3Slave.ini"
+        Dim path As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Mp3Slave.ini")
         Dim Exists As Boolean 'Checks if path exists
 
         Exists = IO.File.Exists(path) 'Tests for file's existance

@@ -1,19 +1,21 @@
 ' One test a job of shared/JOBS.md, through Form1 as the program joins it, then the rules the jobs
-' rest on. Each test works in a folder of its own holding c:\apppath.txt and its songs.
+' rest on. Each test works in a folder of its own holding its songs and, as the user's settings
+' folder, apppath.txt and Mp3Slave.ini.
 Public Class Form1Tests
     Implements IDisposable
 
     Private bar As Form1
     Private Const Song As Integer = 160000 ' ten seconds at 128 kbit/s
 
-    ' Writes the songs (paths under music/, without ".mp3") and c:\apppath.txt naming music/.
+    ' Writes the songs (paths under music/, without ".mp3") and apppath.txt naming music/.
     Private Function NewFolder(ByVal bytes As Integer, ParamArray songs() As String) As String
         Dim dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
         For Each name In songs
             Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(dir, "music", name)))
             File.WriteAllBytes(Path.Combine(dir, "music", name & ".mp3"), New Byte(bytes - 1) {})
         Next
-        File.WriteAllText(Path.Combine(dir, "c:\apppath.txt"), Path.Combine(dir, "music") & Path.DirectorySeparatorChar & vbCrLf)
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", dir)
+        File.WriteAllText(Path.Combine(dir, "apppath.txt"), Path.Combine(dir, "music") & Path.DirectorySeparatorChar & vbCrLf)
         Directory.SetCurrentDirectory(dir)
         Return dir
     End Function
@@ -74,7 +76,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub FirstStartSavesTheChosenFolderAndLoadsIt()
         NewFolder(Song)
-        File.Delete("c:\apppath.txt")
+        File.Delete("apppath.txt")
         ' Under Mono the dialog's preset "C:" is a folder of that name in the working folder.
         Directory.CreateDirectory("C:")
         File.WriteAllBytes(Path.Combine("C:", "First.mp3"), New Byte(Song) {})
@@ -87,7 +89,7 @@ Public Class Form1Tests
         answer.Start()
         Start()
         answer.Stop()
-        Assert.Equal("C:" & Path.DirectorySeparatorChar & Environment.NewLine, File.ReadAllText("c:\apppath.txt"))
+        Assert.Equal("C:" & Path.DirectorySeparatorChar & Environment.NewLine, File.ReadAllText("apppath.txt"))
         Assert.Equal({"First"}, bar.LBMain.Items.Cast(Of String)())
     End Sub
 
@@ -95,9 +97,9 @@ Public Class Form1Tests
     <Fact>
     Public Sub FirstStartCancelEndsTheProgram()
         NewFolder(Song)
-        File.Delete("c:\apppath.txt")
+        File.Delete("apppath.txt")
         Assert.True(RunProgram("search --sync --name ""Browse For Folder"" windowfocus --sync key Escape"))
-        Assert.False(File.Exists("c:\apppath.txt"))
+        Assert.False(File.Exists("apppath.txt"))
     End Sub
 
     ' Job 2; a folder's files come before its subfolders.
@@ -124,13 +126,13 @@ Public Class Form1Tests
         Start()
         Assert.Equal(New Point(500, 500), bar.Location)
         bar.Close()
-        File.WriteAllText("c:\Mp3Slave.ini", "120" & vbCrLf & "340" & vbCrLf)
+        File.WriteAllText("Mp3Slave.ini", "120" & vbCrLf & "340" & vbCrLf)
         Start()
         Assert.Equal(120, bar.Top)
         Assert.Equal(340, bar.Left)
         bar.Location = New Point(60, 70)
         bar.Close()
-        Assert.Equal({"70", "60"}, File.ReadAllLines("c:\Mp3Slave.ini").Take(2))
+        Assert.Equal({"70", "60"}, File.ReadAllLines("Mp3Slave.ini").Take(2))
     End Sub
 
     ' Job 4
@@ -187,7 +189,7 @@ Public Class Form1Tests
         AssertPlaying(bar.LBMain.SelectedIndex)
     End Sub
 
-    ' Job 8
+    ' Job 8; Back on the first song plays it again.
     <Fact>
     Public Sub BackPlaysThePreviousSong()
         NewFolder(Song, "Alpha", "Beta", "Gamma")
@@ -195,9 +197,12 @@ Public Class Form1Tests
         bar.LBMain.SelectedIndex = 2
         Raise(bar.bBack, "OnClick")
         AssertPlaying(1)
+        bar.LBMain.SelectedIndex = 0
+        Raise(bar.bBack, "OnClick")
+        AssertPlaying(0)
         bar.CMSRepeat.PerformClick()
         Raise(bar.bBack, "OnClick")
-        AssertPlaying(1)
+        AssertPlaying(0)
     End Sub
 
     ' Job 9
@@ -286,18 +291,24 @@ Public Class Form1Tests
         AssertPlaying(1)
     End Sub
 
-    ' Job 14: the last song's end stops the advance, with Shuffle too.
+    ' Job 14: the last song's end stops the advance, but not with Repeat or Shuffle.
     <Fact>
     Public Sub TheLastSongsEndStopsTheAdvance()
         NewFolder(1600, "Alpha", "sub/Beta")
         Start()
-        bar.CMSShuffle.PerformClick()
         bar.LBMain.SelectedIndex = 1
         Raise(bar.bPlay, "OnClick")
         Pump(800)
         Assert.Equal(1, bar.LBMain.SelectedIndex)
         Assert.Equal(SongPath(1), bar.Player.URL)
         Assert.Equal(WMPLib.WMPPlayState.wmppsMediaEnded, bar.Player.playState)
+        bar.CMSRepeat.PerformClick()
+        Raise(bar.bPlay, "OnClick")
+        Pump(800)
+        AssertPlaying(1)
+        bar.CMSShuffle.PerformClick()
+        Pump(800)
+        AssertPlaying(bar.LBMain.SelectedIndex)
     End Sub
 
     ' Job 15
@@ -320,7 +331,7 @@ Public Class Form1Tests
         NewFolder(Song, "Alpha")
         Assert.True(RunProgram("mousemove 503 508 click 3 sleep 1 mousemove 600 565 click 1",
                                "search --sync --name ""Mp3 Slave Playlist Change."" windowfocus --sync key Return"))
-        Assert.False(File.Exists("c:\apppath.txt"))
+        Assert.False(File.Exists("apppath.txt"))
     End Sub
 
     ' Job 17
@@ -331,7 +342,7 @@ Public Class Form1Tests
         bar.CMSExit.PerformClick()
         Pump(100)
         Assert.True(bar.IsDisposed)
-        Assert.Equal({"500", "500"}, File.ReadAllLines("c:\Mp3Slave.ini"))
+        Assert.Equal({"500", "500"}, File.ReadAllLines("Mp3Slave.ini"))
     End Sub
 
     ' Job 18
