@@ -90,20 +90,19 @@ Public Class Form1
             Me.Left = 500
 
         Else 'If the file does exist, it reads the data from it and stores it in Top, Left for the form.
-            Dim HorizontalIni As Integer
-            Dim VerticalIni As Integer
-            Me.Top = HorizontalIni
-            Me.Left = VerticalIni
+            Dim TopIni As Integer
+            Dim LeftIni As Integer
+            Me.Top = TopIni
+            Me.Left = LeftIni
 
             ' The file holds two integer lines as FormClosing writes them: Top first, then Left.
-            ' HorizontalIni gets the first line and goes to Top, and VerticalIni gets the second
-            ' and goes to Left. Only these two lines are read, so anything after them is ignored.
+            ' Only these two lines are read, so anything after them is ignored.
             Using sr As New StreamReader(IO.File.Open(path, FileMode.OpenOrCreate))
-                HorizontalIni = sr.ReadLine 'Reads the file until the first line change, stores into an integer
-                VerticalIni = sr.ReadLine 'Reads the first line change until the second. stores into an integer
+                TopIni = sr.ReadLine 'Reads the file until the first line change, stores into an integer
+                LeftIni = sr.ReadLine 'Reads the first line change until the second. stores into an integer
             End Using
-            Me.Top = HorizontalIni 'Sets the form to that location
-            Me.Left = VerticalIni 'Ditto
+            Me.Top = TopIni 'Sets the form to that location
+            Me.Left = LeftIni 'Ditto
         End If
 
     End Sub
