@@ -11,12 +11,9 @@ Public Class Form1
     ''' </summary>
     Dim Playlist(99999, 2) As String
     Dim PauseToggle As Boolean
-    Dim line As String
     Dim justpath As String
-    Dim path As String
     Dim newString As String
     Dim AllSongTotal As Integer
-    Dim z As Integer
     Private Point As New Point
     Private Y As Integer
     ''' <summary>
@@ -71,8 +68,7 @@ Public Class Form1
         Dim ext As Integer = path.LastIndexOf(".")
 
         ' Return the filename, without the extension
-        Dim filename As String = path.Substring(last + 1, ext - last - 1)
-        Return filename
+        Return path.Substring(last + 1, ext - last - 1)
 
     End Function
 
@@ -113,7 +109,6 @@ Public Class Form1
 
         'Initializing virgin variables. When the app is first run apppath should be empty, this of course
         'triggers a VB message that says this is the first time the app has been run.
-        Dim apppath1 As String = apppath
         Dim sr As StreamReader
         sr = New StreamReader(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "apppath.txt"))
         apppath = sr.ReadToEnd()
@@ -135,10 +130,6 @@ Public Class Form1
             End If
 
             Dim path As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "apppath.txt")
-            Dim Exists As Boolean
-
-            Exists = IO.File.Exists(path)
-
 
             ' The stored path ends in the separator and WriteLine adds a line break after it. For example,
             ' "D:\Music\" is saved followed by CR/LF.
@@ -232,9 +223,6 @@ Public Class Form1
         ' with list indexes.
         GetAllAccessibleFiles(apppath, filelist)
 
-        Dim filearray As String()
-        filearray = filelist.ToArray()
-
         Dim Location As String
         Dim FileName As String
 
@@ -273,7 +261,6 @@ Public Class Form1
 
     Private Sub LBMain_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LBMain.DoubleClick
         On Error Resume Next
-        Dim CurrentSelection As String = LBMain.SelectedItem.ToString
         Dim Pos As Integer
         Pos = LBMain.SelectedIndex 'Starts at zero. Make sure not to add 1.
 
@@ -285,8 +272,6 @@ Public Class Form1
         ToolTip1.SetToolTip(bPause, Playlist(LBMain.SelectedIndex + 1, 1))
         ToolTip1.SetToolTip(LBMain, Playlist(LBMain.SelectedIndex + 1, 1))
 
-        Dim fi As System.IO.FileInfo
-        fi = New System.IO.FileInfo(LBMain.SelectedItem.ToString) 'This needs to be done last for some reason. Must be after all other commands.
         Player.URL = Playlist(Pos + 1, 0)
     End Sub
 
@@ -375,11 +360,8 @@ Public Class Form1
                 Player.URL = Playlist(Math.Min(Pos + 2, LBMain.Items.Count), 0)
                 LBMain.SelectedIndex = Math.Min(LBMain.SelectedIndex + 1, LBMain.Items.Count - 1)
             Else
-                Dim Pos1 As Integer
-                Pos1 = LBMain.SelectedIndex
                 ' Repeat replays the current row, index + 1, and leaves the selection where it is.
-                Player.URL = Playlist(Pos1 + 1, 0)
-                LBMain.SelectedIndex = LBMain.SelectedIndex
+                Player.URL = Playlist(LBMain.SelectedIndex + 1, 0)
                 CMSShuffle.Checked = False
             End If
         End If
@@ -433,10 +415,7 @@ ErrorHandler:
                 Player.URL = Playlist(Math.Max(Pos, 1), 0)
                 LBMain.SelectedIndex = Math.Max(LBMain.SelectedIndex - 1, 0)
             Else
-                Dim Pos1 As Integer
-                Pos1 = LBMain.SelectedIndex
-                Player.URL = Playlist(Pos1 + 1, 0)
-                LBMain.SelectedIndex = LBMain.SelectedIndex
+                Player.URL = Playlist(LBMain.SelectedIndex + 1, 0)
                 CMSShuffle.Checked = False
             End If
         End If
@@ -637,10 +616,7 @@ ErrorHandler:
                             Player.URL = Playlist(Pos + 2, 0)
                             LBMain.SelectedIndex = LBMain.SelectedIndex + 1
                         Else
-                            Dim Pos1 As Integer
-                            Pos1 = LBMain.SelectedIndex
-                            Player.URL = Playlist(Pos1 + 1, 0)
-                            LBMain.SelectedIndex = LBMain.SelectedIndex
+                            Player.URL = Playlist(LBMain.SelectedIndex + 1, 0)
                             CMSShuffle.Checked = False
                         End If
                     End If
@@ -699,19 +675,14 @@ ErrorHandler:
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         On Error Resume Next
         Dim path As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Mp3Slave.ini")
-        Dim Exists As Boolean 'Checks if path exists
-
-        Exists = IO.File.Exists(path) 'Tests for file's existance
 
         'Writes the current location of top and left into the file when the app is closed.
-        Dim TextToWrite As Integer = Me.Top
-        Dim TextToWrite2 As Integer = Me.Left
         ' Top is written before Left, which is the order CheckForINI reads them back in.
         ' OpenOrCreate keeps an existing file, and only its first two lines are read later.
         Using sw As New StreamWriter(IO.File.Open(path, FileMode.OpenOrCreate))
             ' Add some text to the file.
-            sw.WriteLine(TextToWrite)
-            sw.WriteLine(TextToWrite2)
+            sw.WriteLine(Me.Top)
+            sw.WriteLine(Me.Left)
         End Using
     End Sub
 
