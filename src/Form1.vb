@@ -133,7 +133,7 @@ Public Class Form1
 
             ' The stored path ends in the separator and WriteLine adds a line break after it. For example,
             ' "D:\Music\" is saved followed by CR/LF.
-            newString = justpath.Replace(Chr(13), "").Replace(Chr(10), "")
+            newString = justpath.Replace(vbCr, "").Replace(vbLf, "")
             Using sw As New StreamWriter(IO.File.Open(path, FileMode.OpenOrCreate))
 
                 ' Add some text to the file.
@@ -146,7 +146,7 @@ Public Class Form1
         End If
         ' This runs for both branches. Text read back from the file carries the line break
         ' WriteLine added, and GetAllAccessibleFiles needs the bare folder path.
-        apppath = apppath.Replace(Chr(13), "").Replace(Chr(10), "")
+        apppath = apppath.Replace(vbCr, "").Replace(vbLf, "")
 
         'Some more init.
         Me.Height = 16
