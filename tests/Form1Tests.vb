@@ -1,6 +1,5 @@
-' One test a job of shared/JOBS.md, through Form1 as the program joins it, then the rules the jobs
-' rest on. Each test works in a folder of its own holding its songs and, as the user's settings
-' folder, apppath.txt and Mp3Slave.ini.
+' Tests of the bar, through Form1 as the program joins it. Each test works in a folder of its own
+' holding its songs and, as the user's settings folder, apppath.txt and Mp3Slave.ini.
 Public Class Form1Tests
     Implements IDisposable
 
@@ -72,7 +71,6 @@ Public Class Form1Tests
         Pump(50)
     End Sub
 
-    ' Job 1
     <Fact>
     Public Sub FirstStartSavesTheChosenFolderAndLoadsIt()
         NewFolder(Song)
@@ -93,7 +91,7 @@ Public Class Form1Tests
         Assert.Equal({"First"}, bar.LBMain.Items.Cast(Of String)())
     End Sub
 
-    ' Job 1: Cancel ends the program and saves nothing.
+    ' Cancel ends the program and saves nothing.
     <Fact>
     Public Sub FirstStartCancelEndsTheProgram()
         NewFolder(Song)
@@ -102,7 +100,7 @@ Public Class Form1Tests
         Assert.False(File.Exists("apppath.txt"))
     End Sub
 
-    ' Job 2; a folder's files come before its subfolders.
+    ' A folder's files come before its subfolders.
     <Fact>
     Public Sub LaterStartListsTheSongsAndPlaysOne()
         NewFolder(Song, "sub/Gamma", "Alpha", "Beta", "sub/deeper/Delta")
@@ -119,7 +117,7 @@ Public Class Form1Tests
         Assert.Contains(bar.BackColor, {Color.Blue, Color.Black})
     End Sub
 
-    ' Job 3; the file holds Top, then Left.
+    ' The file holds Top, then Left.
     <Fact>
     Public Sub PositionIsReadAtStartAndWrittenAtClose()
         NewFolder(Song, "Alpha")
@@ -135,7 +133,6 @@ Public Class Form1Tests
         Assert.Equal({"70", "60"}, File.ReadAllLines("Mp3Slave.ini").Take(2))
     End Sub
 
-    ' Job 4
     <Fact>
     Public Sub PlayPlaysTheSelectedSong()
         NewFolder(Song, "Alpha", "Beta", "Gamma")
@@ -147,7 +144,6 @@ Public Class Form1Tests
         Assert.True(bar.Timer1.Enabled)
     End Sub
 
-    ' Job 5
     <Fact>
     Public Sub StopStopsAndTurnsMaroon()
         NewFolder(Song, "Alpha")
@@ -160,7 +156,6 @@ Public Class Form1Tests
         Assert.False(bar.TalkNewsRadioToolStripMenuItem.Checked)
     End Sub
 
-    ' Job 6
     <Fact>
     Public Sub PauseTogglesBetweenPausedAndPlaying()
         NewFolder(Song, "Alpha")
@@ -173,7 +168,6 @@ Public Class Form1Tests
         Assert.True(bar.Timer1.Enabled)
     End Sub
 
-    ' Job 7, with Repeat and Shuffle.
     <Fact>
     Public Sub NextPlaysTheNextSongOrRepeatsOrShuffles()
         NewFolder(Song, "Alpha", "Beta", "Gamma")
@@ -189,7 +183,7 @@ Public Class Form1Tests
         AssertPlaying(bar.LBMain.SelectedIndex)
     End Sub
 
-    ' Job 8; Back on the first song plays it again.
+    ' Back on the first song plays it again.
     <Fact>
     Public Sub BackPlaysThePreviousSong()
         NewFolder(Song, "Alpha", "Beta", "Gamma")
@@ -205,7 +199,6 @@ Public Class Form1Tests
         AssertPlaying(0)
     End Sub
 
-    ' Job 9
     <Fact>
     Public Sub FastForwardScansForward()
         NewFolder(Song, "Alpha")
@@ -215,7 +208,6 @@ Public Class Form1Tests
         Assert.True(bar.Timer1.Enabled)
     End Sub
 
-    ' Job 10
     <Fact>
     Public Sub PressingAButtonSwapsItsImageAndTheRightButtonOpensTheMenu()
         NewFolder(Song, "Alpha")
@@ -234,7 +226,7 @@ Public Class Form1Tests
         Next
     End Sub
 
-    ' Job 11; the bar stays on the screen.
+    ' The bar stays on the screen.
     <Fact>
     Public Sub DraggingMovesTheBarAndKeepsItOnTheScreen()
         NewFolder(Song, "Alpha")
@@ -253,7 +245,6 @@ Public Class Form1Tests
         Assert.Equal(0, bar.Left)
     End Sub
 
-    ' Job 12
     <Fact>
     Public Sub ShowPlaylistOpensTheListAboveTheBar()
         NewFolder(Song, "Alpha")
@@ -269,7 +260,6 @@ Public Class Form1Tests
         Assert.Equal(barTop, bar.PointToScreen(bar.bPlay.Location).Y)
     End Sub
 
-    ' Job 13
     <Fact>
     Public Sub DoubleClickingASongPlaysIt()
         NewFolder(Song, "Alpha", "Beta", "Gamma")
@@ -279,7 +269,6 @@ Public Class Form1Tests
         AssertPlaying(2)
     End Sub
 
-    ' Job 14
     <Fact>
     Public Sub AnEndedSongIsFollowedByTheNext()
         NewFolder(Song, "Alpha", "sub/Beta")
@@ -291,7 +280,7 @@ Public Class Form1Tests
         AssertPlaying(1)
     End Sub
 
-    ' Job 14: the last song's end stops the advance, but not with Repeat or Shuffle.
+    ' The last song's end stops the advance, but not with Repeat or Shuffle.
     <Fact>
     Public Sub TheLastSongsEndStopsTheAdvance()
         NewFolder(1600, "Alpha", "sub/Beta")
@@ -311,7 +300,6 @@ Public Class Form1Tests
         AssertPlaying(bar.LBMain.SelectedIndex)
     End Sub
 
-    ' Job 15
     <Fact>
     Public Sub RepeatAndShuffleExcludeEachOther()
         NewFolder(Song, "Alpha")
@@ -325,7 +313,7 @@ Public Class Form1Tests
         Assert.False(bar.CMSShuffle.Checked)
     End Sub
 
-    ' Job 16: the program is run itself, since it ends with End.
+    ' The program is run itself, since it ends with End.
     <Fact>
     Public Sub ChangePlaylistDirectoryDeletesTheSavedFolderAndEnds()
         NewFolder(Song, "Alpha")
@@ -334,7 +322,6 @@ Public Class Form1Tests
         Assert.False(File.Exists("apppath.txt"))
     End Sub
 
-    ' Job 17
     <Fact>
     Public Sub ExitClosesTheProgramAndSavesThePosition()
         NewFolder(Song, "Alpha")
@@ -345,7 +332,6 @@ Public Class Form1Tests
         Assert.Equal({"500", "500"}, File.ReadAllLines("Mp3Slave.ini"))
     End Sub
 
-    ' Job 18
     <Fact>
     Public Sub AlwaysOnTopToggles()
         NewFolder(Song, "Alpha")
@@ -358,7 +344,6 @@ Public Class Form1Tests
         Assert.True(bar.AOT.Checked)
     End Sub
 
-    ' Job 19
     <Fact>
     Public Sub ARadioStationStopsThePlayerAndNamesTheNextSong()
         NewFolder(Song, "Alpha", "Beta")
@@ -371,7 +356,6 @@ Public Class Form1Tests
         Assert.Equal("Next song in queue: " & bar.LBMain.SelectedItem.ToString(), bar.ToolTip1.GetToolTip(bar.bNext))
     End Sub
 
-    ' Job 20
     <Fact>
     Public Sub Button1PlaysTheNextSong()
         NewFolder(Song, "Alpha", "Beta", "Gamma")
