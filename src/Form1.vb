@@ -72,10 +72,15 @@ Public Class Form1
 
     End Function
 
+    ' The saved folder and the position live in the user's application data folder.
+    Private Function SettingsFile(ByVal name As String) As String
+        Return IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), name)
+    End Function
+
     'Checks if the INI file Mp3Slave.ini in the user's application data folder exists, if not, it writes it, if so, it reads it.
     Private Sub CheckForINI()
         On Error Resume Next
-        Dim path As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Mp3Slave.ini")
+        Dim path As String = SettingsFile("Mp3Slave.ini")
         Dim Exists As Boolean 'Checks if path exists
 
         Exists = IO.File.Exists(path) 'Tests for file's existance
@@ -110,7 +115,7 @@ Public Class Form1
         'Initializing virgin variables. When the app is first run apppath should be empty, this of course
         'triggers a VB message that says this is the first time the app has been run.
         Dim sr As StreamReader
-        sr = New StreamReader(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "apppath.txt"))
+        sr = New StreamReader(SettingsFile("apppath.txt"))
         apppath = sr.ReadToEnd()
         sr.Dispose()
 
@@ -129,7 +134,7 @@ Public Class Form1
                 End
             End If
 
-            Dim path As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "apppath.txt")
+            Dim path As String = SettingsFile("apppath.txt")
 
             ' The stored path ends in the separator and WriteLine adds a line break after it. For example,
             ' "D:\Music\" is saved followed by CR/LF.
@@ -667,14 +672,14 @@ ErrorHandler:
     Private Sub CMSChange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMSChange.Click
         On Error Resume Next
         'Kills the path text file called apppath.txt to restart the application setup with the folder navigation.
-        Kill(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "apppath.txt"))
+        Kill(SettingsFile("apppath.txt"))
         MsgBox("Mp3 Slave will now close. Restart Mp3 Slave to be prompted to change your playlist.", MsgBoxStyle.Information, "Mp3 Slave Playlist Change.")
         End
     End Sub
 
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         On Error Resume Next
-        Dim path As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Mp3Slave.ini")
+        Dim path As String = SettingsFile("Mp3Slave.ini")
 
         'Writes the current location of top and left into the file when the app is closed.
         ' Top is written before Left, which is the order CheckForINI reads them back in.
